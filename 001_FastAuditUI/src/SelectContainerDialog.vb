@@ -24,6 +24,7 @@ Public Class SelectContainerDialog
         ' form stays disabled until LoadCompleted re-enables it.
         AdTreeView1.LoadOnDemand = True
         AdTreeView1.ShowContainersAndOUsOnly = True
+        AdTreeView1.LdapPrefix = My.Settings.LdapPrefix
         AdTreeView1.LoadDirectoryObjectsAsync()
     End Sub
 
@@ -48,7 +49,7 @@ Public Class SelectContainerDialog
         Else
             IncludeSubContainers = SubChk.Checked
             Try
-                SelectedContainer = New System.DirectoryServices.DirectoryEntry("LDAP://" & AdTreeView1.SelectedNode.DistinguishedName)
+                SelectedContainer = New System.DirectoryServices.DirectoryEntry("LDAP://" & AdTreeView1.LdapPrefix & AdTreeView1.SelectedNode.DistinguishedName)
                 ' Set only after SelectedContainer is assigned, so an OK result always carries a
                 ' container. If the bind throws, the dialog stays open.
                 Me.DialogResult = DialogResult.OK

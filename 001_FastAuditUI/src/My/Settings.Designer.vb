@@ -50,6 +50,15 @@ Namespace My
                 Me("AutoCheckForUpdates") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property LdapPrefix() As String
+            Get
+                Return CType(Me("LdapPrefix"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
