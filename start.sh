@@ -8,8 +8,11 @@ bash stubs/ldap/start.sh
 python3 stubs/update-server/server.py 8642 &
 trap 'kill $!' EXIT
 # The program runs from a copy, with the directory setting pointed at the stand-in and a copy of
-# the registry store, since Mono writes into it.
-RUN=$(mktemp -d)
+# the registry store, since Mono writes into it. The copy's folder stays the same, since Mono
+# keeps the saved settings by the program's path.
+RUN=${TMPDIR:-/tmp}/fastaudit-run
+rm -rf "$RUN"
+mkdir -p "$RUN"
 cp -r 001_FastAuditUI/src/bin/Debug/net48/. "$RUN"
 cp -r stubs/registry "$RUN/registry"
 sed -i '/name="LdapPrefix"/,/<\/setting>/s|<value */>|<value>localhost/</value>|' "$RUN/FastAuditUI.exe.config"
