@@ -560,10 +560,11 @@ Public Class MainForm
                                 For CurCol As Integer = 0 To ResultsDGV.ColumnCount - 1
                                     If CurCol <> ResultsDGV.ColumnCount - 1 Then
                                         ' CStr of an empty cell gives an empty string, so software
-                                        ' rows write "" for the key and ID columns.
-                                        SR.Write("""" & CStr(ResultsDGV.Rows(CurRow).Cells(CurCol).Value) & """,")
+                                        ' rows write "" for the key and ID columns. Quotes in a value
+                                        ' are doubled.
+                                        SR.Write("""" & Replace(CStr(ResultsDGV.Rows(CurRow).Cells(CurCol).Value), """", """""") & """,")
                                     Else
-                                        SR.Write("""" & CStr(ResultsDGV.Rows(CurRow).Cells(CurCol).Value) & """" & vbNewLine)
+                                        SR.Write("""" & Replace(CStr(ResultsDGV.Rows(CurRow).Cells(CurCol).Value), """", """""") & """" & vbNewLine)
                                     End If
                                 Next
                             Next

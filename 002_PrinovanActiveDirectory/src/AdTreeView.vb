@@ -109,9 +109,11 @@ Public Class AdTreeView
     End Sub
     ''' <summary>
     ''' Returns once the thread has started. Results arrive on the UI thread through LoadCompleted,
-    ''' LoadingObjectChanged or ExceptionThrown.
+    ''' LoadingObjectChanged or ExceptionThrown. Throws InvalidOperationException while a load is
+    ''' in progress.
     ''' </summary>
     Public Sub LoadDirectoryObjectsAsync(ByVal RootPath As String)
+        If _LoadInProgress Then Throw New InvalidOperationException("A load is already in progress. Test the LoadInProgress property before starting another load")
         ' Clearing first keeps a repeated load from adding a second root beside the first.
         Nodes.Clear()
         _LoadCancelled = False
@@ -145,9 +147,10 @@ Public Class AdTreeView
     ''' BeforeExpand. Control.Invoke runs synchronously in the latter case.
     ''' </summary>
     Private Sub LoadDirectoryObjects(ByVal LoadArguments As Object)
+        Dim RootDirEntry As DirectoryEntry = Nothing
         Try
             Dim LoadArgs As LoadArgs = CType(LoadArguments, LoadArgs)
-            Dim RootDirEntry As New DirectoryEntry(LoadArgs.RootDirectoryEntryPath, AuthUsername, AuthPassword, AuthenticationTypes.Secure)
+            RootDirEntry = New DirectoryEntry(LoadArgs.RootDirectoryEntryPath, AuthUsername, AuthPassword, AuthenticationTypes.Secure)
             ' Binding happens here, so a bad path or bad credentials throw at this point and are
             ' reported through ExceptionThrown.
             Dim RootPathString As String = RootDirEntry.Properties("distinguishedName").Value.ToString
@@ -185,7 +188,9 @@ Public Class AdTreeView
 
             End Try
         Finally
-            ' Runs on every path, including cancellation and errors.
+            ' Runs on every path, including cancellation and errors. Releases the root entry's
+            ' directory connection.
+            If RootDirEntry IsNot Nothing Then RootDirEntry.Dispose()
             _LoadInProgress = False
         End Try
     End Sub
@@ -204,8 +209,9 @@ Public Class AdTreeView
             ' DirectoryEntry. Members are not recursed into.
             Dim members As System.Collections.IEnumerable = CType(ObjectDE.Invoke("Members", Nothing), System.Collections.IEnumerable)
             For Each x As Object In members
-                Dim directoryObjectEntry As New DirectoryEntry(x)
-                ADNode.Nodes.Add(New AdTreeNode(directoryObjectEntry.Name.Remove(0, 3), directoryObjectEntry.Properties("distinguishedName").Value.ToString, GetAdObjectType(directoryObjectEntry)))
+                Using directoryObjectEntry As New DirectoryEntry(x)
+                    ADNode.Nodes.Add(New AdTreeNode(directoryObjectEntry.Name.Remove(0, 3), directoryObjectEntry.Properties("distinguishedName").Value.ToString, GetAdObjectType(directoryObjectEntry)))
+                End Using
             Next
         ElseIf Recursive Then 'ONLY load children of these objects if instructed to do so...keeps load times to a minumum for the root nodes
             For Each child As DirectoryEntry In ObjectDE.Children

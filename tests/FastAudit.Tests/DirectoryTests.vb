@@ -41,7 +41,7 @@ Public Class DirectoryTests
     Private Function LoadTree(ByVal RootPath As String) As String
         Events.Clear()
         Tree.LoadDirectoryObjectsAsync(RootPath)
-        DialogAnswerer.WaitFor(Function() Events.Any(Function(e) Not e.StartsWith("Loading ")))
+        DialogAnswerer.WaitFor(Function() Events.Any(Function(e) Not e.StartsWith("Loading ")) AndAlso Not Tree.LoadInProgress)
         Return Events.Last()
     End Function
 
