@@ -142,7 +142,6 @@ Public Class MainForm
 
             'Kick off the audit for each computer in the list
             For Each Computer As String In ComputersListBox.Items
-                Dim tcb As New WaitCallback(AddressOf PerformAudit)
                 ' Checkbox values are copied here on the UI thread because worker threads must not
                 ' read controls. Changing a box mid-run does not affect audits already queued.
                 Dim argToPass As AuditArgs = New AuditArgs()
@@ -150,7 +149,7 @@ Public Class MainForm
                 argToPass.DoPingTest = PingChk.Checked
                 argToPass.GetWindowsKey = WindowsProdKeyChk.Checked
                 argToPass.GetWindowsProductId = WindowsProductIdChk.Checked
-                ThreadPool.QueueUserWorkItem(tcb, argToPass)
+                ThreadPool.QueueUserWorkItem(AddressOf PerformAudit, argToPass)
             Next
 
         End If

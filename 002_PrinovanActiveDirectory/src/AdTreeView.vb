@@ -154,7 +154,7 @@ Public Class AdTreeView
             ' Binding happens here, so a bad path or bad credentials throw at this point and are
             ' reported through ExceptionThrown.
             Dim RootPathString As String = RootDirEntry.Properties("distinguishedName").Value.ToString
-            Me.Invoke(New Action(Of String)(AddressOf UI_RaiseProgressChangedEvent), New Object() {RootPathString})
+            Me.Invoke(New Action(Of String)(AddressOf UI_RaiseProgressChangedEvent), RootPathString)
             ' For example, "DC=corp" becomes "corp".
             Dim RootADNode As New AdTreeNode(RootDirEntry.Name.Remove(0, 3), RootPathString, GetAdObjectType(RootDirEntry))
             For Each entry As DirectoryEntry In RootDirEntry.Children
@@ -169,7 +169,7 @@ Public Class AdTreeView
                 If ADNode IsNot Nothing Then RootADNode.Nodes.Add(ADNode)
             Next
             If LoadArgs.InitialLoad Then
-                Me.Invoke(New Action(Of AdTreeNode)(AddressOf UI_bgthread_Completed), New Object() {RootADNode})
+                Me.Invoke(New Action(Of AdTreeNode)(AddressOf UI_bgthread_Completed), RootADNode)
             Else
                 ' Removes the "Loading..." placeholder and any children loaded by an earlier
                 ' expansion.
@@ -183,7 +183,7 @@ Public Class AdTreeView
             Try
                 ' Invoke can itself fail, for example once the control's handle is gone. That
                 ' second failure is dropped so the thread still ends.
-                Me.Invoke(New Action(Of AdTreeViewExceptionEventArgs)(AddressOf UI_RaiseExceptionThrownEvent), New Object() {New AdTreeViewExceptionEventArgs(ex, "Unexpected error in LoadDirectoryObjects")})
+                Me.Invoke(New Action(Of AdTreeViewExceptionEventArgs)(AddressOf UI_RaiseExceptionThrownEvent), New AdTreeViewExceptionEventArgs(ex, "Unexpected error in LoadDirectoryObjects"))
             Catch ex2 As Exception
 
             End Try
@@ -200,7 +200,7 @@ Public Class AdTreeView
     Private Function GetChildObjects(ByVal ObjectDE As DirectoryEntry, ByVal Recursive As Boolean, ByVal ContainersOnly As Boolean) As AdTreeNode
         Dim ObjectDN As String = ObjectDE.Properties("distinguishedName").Value.ToString
         ' Progress is raised for every object visited, including those the filter then drops.
-        Me.Invoke(New Action(Of String)(AddressOf UI_RaiseProgressChangedEvent), New Object() {ObjectDN})
+        Me.Invoke(New Action(Of String)(AddressOf UI_RaiseProgressChangedEvent), ObjectDN)
         If ContainersOnly AndAlso ObjectDE.SchemaClassName <> "organizationalUnit" AndAlso ObjectDE.SchemaClassName <> "container" AndAlso ObjectDE.SchemaClassName <> "domainDNS" Then Return Nothing
         Dim ADNode As New AdTreeNode(ObjectDE.Name.Remove(0, 3), ObjectDN, GetAdObjectType(ObjectDE))
         'load children of groups...performed based on the setting only!
