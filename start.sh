@@ -3,7 +3,7 @@
 # registry, all in stubs/) and then the program with them. Run as root, under X.
 set -e
 cd "$(dirname "$0")"
-dotnet build -v q -nologo 001_FastAuditUI/src/FastAuditUI.vbproj
+dotnet build -v q -nologo FastAuditUI/src/FastAuditUI.vbproj
 bash stubs/ldap/start.sh
 python3 stubs/update-server/server.py 8642 &
 trap 'kill $!' EXIT
@@ -13,7 +13,7 @@ trap 'kill $!' EXIT
 RUN=${TMPDIR:-/tmp}/fastaudit-run
 rm -rf "$RUN"
 mkdir -p "$RUN"
-cp -r 001_FastAuditUI/src/bin/Debug/net48/. "$RUN"
+cp -r FastAuditUI/src/bin/Debug/net48/. "$RUN"
 cp -r stubs/registry "$RUN/registry"
 sed -i '/name="LdapPrefix"/,/<\/setting>/s|<value */>|<value>localhost/</value>|' "$RUN/FastAuditUI.exe.config"
 cd "$RUN"
