@@ -30,7 +30,7 @@ Public Class ExampleForm
 
     'Copy the settings to the tree and start loading on its background thread
     Private Sub StartLoad() Handles LoadBtn.Click
-        ' ExpandGroups throws while a load runs, so no second load is started.
+        ' ExpandGroups and LoadDirectoryObjectsAsync throw while a load runs, so no second load is started.
         If AdTreeView1.LoadInProgress Then
             AddStatus("A load is already in progress")
             Return
